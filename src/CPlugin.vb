@@ -31,7 +31,7 @@ Public Class CPlugin
 
         Dim dlgResult As System.Windows.Forms.DialogResult = f.ShowDialog()
 
-        If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Function
+        If dlgResult = Windows.Forms.DialogResult.Cancel Then Return 1
         bUpdateStructureNeeded = False
 
         'Set an Undo bookmark

@@ -15,6 +15,9 @@ Partial Public Class frmNameParameters
     ''' so prefixes typed later are kept on later runs.
     ''' </summary>
     Private Sub frnNameParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load on every ShowDialog, so its work is done only the first time.
+        Static bLoaded As Boolean
+        If bLoaded Then Exit Sub Else bLoaded = True
         txtCovariances.Text = "C"
         txtWeights.Text = "W"
         txtVariances.Text = "V"
