@@ -63,7 +63,8 @@ Public Class CPlugin
                     End If
                 End If
                 ' Exogenous variables keep their variance in Value1 and their mean in Value2.
-                ' Endogenous variables keep their intercept in Value2.
+                ' Endogenous variables keep their intercept in Value2. A disabled means or intercepts box
+                ' (not estimated) names nothing, even when it stays checked from an earlier run.
                 If oElement.IsExogenousVariable Then
                     If f.chkVariances.CheckState = CheckState.Checked Then
                         If oElement.Value1 = "" Then
@@ -73,7 +74,7 @@ Public Class CPlugin
 
                         End If
                     End If
-                    If f.chkMeans.CheckState = CheckState.Checked Then
+                    If f.chkMeans.Enabled AndAlso f.chkMeans.CheckState = CheckState.Checked Then
                         If oElement.Value2 = "" Then
                             nMeans = nMeans + 1
                             oElement.Value2 = f.txtMeans.Text & CStr(nMeans)
@@ -82,7 +83,7 @@ Public Class CPlugin
                     End If
                 End If
                 If oElement.IsEndogenousVariable Then
-                    If f.chkIntercepts.CheckState = CheckState.Checked Then
+                    If f.chkIntercepts.Enabled AndAlso f.chkIntercepts.CheckState = CheckState.Checked Then
                         If oElement.Value2 = "" Then
                             nIntercepts = nIntercepts + 1
                             oElement.Value2 = f.txtIntercepts.Text & CStr(nIntercepts)

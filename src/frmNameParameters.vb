@@ -11,20 +11,22 @@ Partial Public Class frmNameParameters
     End Sub
 
     ''' <summary>
-    ''' Load runs only the first time the form is shown. The dialog is hidden rather than disposed,
-    ''' so prefixes typed later are kept on later runs.
+    ''' The prefixes are set only the first time the form is shown. The dialog is hidden rather than
+    ''' disposed, so prefixes typed later are kept on later runs.
     ''' </summary>
-    Private Sub frnNameParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Mono raises Load on every ShowDialog, so its work is done only the first time.
+    Private Sub frnNameParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, MyBase.VisibleChanged
+        ' Mono raises Load on every ShowDialog, so the prefixes are set only the first time.
         Static bLoaded As Boolean
-        If bLoaded Then Exit Sub Else bLoaded = True
-        txtCovariances.Text = "C"
-        txtWeights.Text = "W"
-        txtVariances.Text = "V"
-        txtMeans.Text = "M"
-        txtIntercepts.Text = "I"
+        If Not bLoaded Then
+            txtCovariances.Text = "C"
+            txtWeights.Text = "W"
+            txtVariances.Text = "V"
+            txtMeans.Text = "M"
+            txtIntercepts.Text = "I"
+        End If
+        bLoaded = True
         ' Means and intercepts exist only when the analysis estimates them, so their controls
-        ' follow that analysis property.
+        ' follow that analysis property each time the form is shown.
         Dim bMeansInterceptsCheckState As Boolean = AmosGraphics.PathDiagrammer.GetCheckBox("AnalysisPropertiesForm", "MeansInterceptsCheck").Checked
         txtMeans.Enabled = bMeansInterceptsCheckState
         txtIntercepts.Enabled = bMeansInterceptsCheckState

@@ -99,9 +99,12 @@ Public Class NameParametersTests
 
     <Fact>
     Public Sub WithoutMeansAndInterceptsTheirControlsAreDisabledAndDefaultsAreFilled()
+        ' Means and intercepts are estimated and checked in a cancelled run, then no longer estimated.
+        Dim plugin As New CPlugin
+        Run(plugin, Entry("chkCovariances chkVariances chkMeans chkIntercepts", "btnCancel"))
         PathDiagrammer.GetCheckBox("AnalysisPropertiesForm", "MeansInterceptsCheck").Checked = False
         Dim shown As String = ""
-        Run(New CPlugin,
+        Run(plugin,
             Sub(dialog)
                 For Each name In {"chkMeans", "chkIntercepts", "txtMeans", "txtIntercepts", "chkCovariances"}
                     shown &= Control(Of Control)(dialog, name).Enabled & " "
@@ -110,7 +113,7 @@ Public Class NameParametersTests
                     shown &= Control(Of TextBox)(dialog, name).Text
                 Next
             End Sub,
-            Entry("chkCovariances chkVariances", "btnOK"))
+            Entry(Nothing, "btnOK"))
         Assert.Equal("False False False False True CWVMI", shown)
         Assert.Equal("V1/ v_named/ V2/m_named / / / w_named/ / C1/ c_named/ C2/", Names())
     End Sub
