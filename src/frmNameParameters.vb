@@ -14,8 +14,9 @@ Partial Public Class frmNameParameters
     ''' The prefixes are set only the first time the form is shown. The dialog is hidden rather than
     ''' disposed, so prefixes typed later are kept on later runs.
     ''' </summary>
-    Private Sub frnNameParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, MyBase.VisibleChanged
-        ' Mono raises Load on every ShowDialog, so the prefixes are set only the first time.
+    Private Sub frnNameParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        ' VisibleChanged is raised each time the dialog is shown or hidden, so the prefixes are set
+        ' only the first time.
         Static bLoaded As Boolean
         If Not bLoaded Then
             txtCovariances.Text = "C"
