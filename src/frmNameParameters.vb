@@ -14,7 +14,7 @@ Partial Public Class frmNameParameters
     ''' The prefixes are set only the first time the form is shown. The dialog is hidden rather than
     ''' disposed, so prefixes typed later are kept on later runs.
     ''' </summary>
-    Private Sub frnNameParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+    Private Sub frmNameParameters_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         ' VisibleChanged is raised each time the dialog is shown or hidden, so the prefixes are set
         ' only the first time.
         Static bLoaded As Boolean
