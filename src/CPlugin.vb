@@ -16,9 +16,9 @@ Public Class CPlugin
     'act as if the command were cancelled. 
     Public Function MainSub() As Integer Implements AmosGraphics.IPlugin.MainSub
 
-        ' nParameters counts covariances only. Each type numbers from 1 on its own, e.g. two
-        ' unnamed covariances and one unnamed path give C1, C2 and W1.
-        Dim nParameters As Integer = 0
+        ' Each type numbers from 1 on its own, e.g. two unnamed covariances and one unnamed path
+        ' give C1, C2 and W1.
+        Dim nCovariances As Integer = 0
         Dim oElement As AmosGraphics.PDElement
         Dim nIntercepts As Integer = 0
         Dim nMeans As Integer = 0
@@ -45,8 +45,8 @@ Public Class CPlugin
                         ' Only empty names are filled, and an existing name never advances the
                         ' counter.
                         If oElement.Value1 = "" Then
-                            nParameters = nParameters + 1
-                            oElement.Value1 = f.txtCovariances.Text & CStr(nParameters)
+                            nCovariances = nCovariances + 1
+                            oElement.Value1 = f.txtCovariances.Text & CStr(nCovariances)
                             bUpdateStructureNeeded = True
 
                         End If
