@@ -29,9 +29,7 @@ Public Class CPlugin
         ' The input diagram is shown so the model being named is the one on screen.
         AmosGraphics.PathDiagrammer.DisplayInputPD()
 
-        Dim dlgResult As System.Windows.Forms.DialogResult = f.ShowDialog()
-
-        If dlgResult = Windows.Forms.DialogResult.Cancel Then Return 1
+        If f.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Return 1
         bUpdateStructureNeeded = False
 
         'Set an Undo bookmark
