@@ -1,4 +1,4 @@
-' The plug-in's jobs, run as the host joins them: a diagram in PathDiagrammer, a CPlugin, and
+' What the plug-in does, run the way the host runs it: a diagram in PathDiagrammer, a CPlugin, and
 ' MainSub driving the real dialog the way a user does, while the host calls are read from what
 ' the host writes.
 Public Class NameParametersTests
