@@ -15,8 +15,9 @@ Partial Public Class frmNameParameters
     ''' disposed, so prefixes typed later are kept on later runs.
     ''' </summary>
     Private Sub frmNameParameters_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
-        ' VisibleChanged is raised each time the dialog is shown or hidden, so the prefixes are set
-        ' only the first time.
+        ' VisibleChanged is raised each time the dialog is shown or hidden. Only showings are
+        ' handled, and the prefixes are set only the first time.
+        If Not Visible Then Return
         Static bLoaded As Boolean
         If Not bLoaded Then
             txtCovariances.Text = "C"
